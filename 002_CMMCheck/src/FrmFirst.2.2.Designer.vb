@@ -1,0 +1,4 @@
+Partial Class FrmFirst
+    Inherits System.Windows.Forms.Form
+
+End Class
