@@ -191,7 +191,7 @@ public class HexMFConnector : IAsyncDisposable
     {
         try
         {
-            var rawResponse = await _jsonRpc!.InvokeAsync<JToken>(method, cancellationToken)
+            var rawResponse = await _jsonRpc!.InvokeWithCancellationAsync<JToken>(method, null, cancellationToken)
                 .ConfigureAwait(false);
             
             // Parse the successful response
@@ -287,7 +287,8 @@ public class HexMFConnector : IAsyncDisposable
     private void ThrowIfDisposed()
     {
         // This volatile read pairs with the Interlocked.Exchange calls in the dispose paths.
-        ObjectDisposedException.ThrowIf(Volatile.Read(ref _disposed) != 0, this);
+        if (Volatile.Read(ref _disposed) != 0)
+            throw new ObjectDisposedException(GetType().FullName);
     }
 
     private async Task CloseAsync()
@@ -339,7 +340,7 @@ public class HexMFConnector : IAsyncDisposable
             _jsonRpc.Dispose();
             try
             {
-                await listenCompletion.WaitAsync(TimeSpan.FromSeconds(2)).ConfigureAwait(false);
+                await Task.WhenAny(listenCompletion, Task.Delay(TimeSpan.FromSeconds(2))).ConfigureAwait(false);
             }
             catch
             {
@@ -376,7 +377,7 @@ public class HexMFConnector : IAsyncDisposable
             _jsonRpc.Dispose();
             try
             {
-                await listenCompletion.WaitAsync(TimeSpan.FromSeconds(2)).ConfigureAwait(false);
+                await Task.WhenAny(listenCompletion, Task.Delay(TimeSpan.FromSeconds(2))).ConfigureAwait(false);
             }
             catch
             {
@@ -531,19 +532,21 @@ public class HexMFConnector : IAsyncDisposable
             // Only RemoteInvocationException is swallowed per tip. A lost connection or
             // cancellation ends the whole loop with an exception, and Probes keeps its previous
             // list.
-            await Parallel.ForEachAsync(
-                realTips,
-                new ParallelOptions
+            using var throttle = new SemaphoreSlim(MaxConcurrentTipRequests);
+            await Task.WhenAll(realTips.Select(async info =>
                 {
-                    MaxDegreeOfParallelism = MaxConcurrentTipRequests,
-                    CancellationToken = cancellationToken
-                },
-                async (info, ct) =>
-                {
-                    var data = await LoadTipDataAsync(info, options, ct).ConfigureAwait(false);
-                    if (data is TipData d)
-                        collected.Add(d);
-                }).ConfigureAwait(false);
+                    await throttle.WaitAsync(cancellationToken).ConfigureAwait(false);
+                    try
+                    {
+                        var data = await LoadTipDataAsync(info, options, cancellationToken).ConfigureAwait(false);
+                        if (data is TipData d)
+                            collected.Add(d);
+                    }
+                    finally
+                    {
+                        throttle.Release();
+                    }
+                })).ConfigureAwait(false);
 
             // Re-impose deterministic order before grouping so consecutive
             // runs publish identical probe/tip layouts. Key: assembly,

@@ -70,6 +70,8 @@ Public Class ClsPcdSettings
     Public Property ProbeHeadOrientation As String
     Public Property UnloadProbe As String
     Public Property CtsServerID As Integer
+    Public Property Environment As String
+    Public Property SearchOrder As Integer
 End Class
 Public Class ClsPcdMsg
     Public Property LaterVers As String
@@ -101,60 +103,5 @@ Public Class PcdSet
     Public Property DefaultValues As String() = {"", "", "", "", ""}
     Public Overrides Function ToString() As String
         Return String.Format("{0} - {1} - {2}", Section, Entry, OriginalValue)
-    End Function
-End Class
-Public Class ClsSpecificationCheck
-    Public Property Vendor As String
-    Public Property ExeName As String
-    Public Property ExePath As String
-    Public Property WorkingPath As String
-    Public Property ArtefactPath As String
-    Public Property SettingsFile As String
-    Public Property Available As Boolean = False
-
-    Private ReadOnly guid As String
-
-    Sub New()
-        Vendor = "AfM"
-        ExeName = "SpecificationCheck"
-        guid = "{D271A4ED-5112-40EB-8A15-AF7C3630D345}_is1"
-        ' guid and ExeName must be set before this call because the lookup builds the key name and
-        ' the exe file name from them.
-        ExePath = SpecificationCheckPath()
-        ' ExePath is Nothing whenever the key, the InstallLocation value or the exe file is
-        ' missing, so Available is True only when the file existed at construction.
-        Available = Not String.IsNullOrEmpty(ExePath)
-        ' Built even when the application is not found. The path is only composed here; no folder
-        ' is created.
-        WorkingPath = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonDocuments).ToString, $"{Vendor}\{ExeName}")
-    End Sub
-
-    Private Function SpecificationCheckPath() As String
-        Try
-            ' Get install location
-            Dim regKey As String = String.Format("SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\{0}", guid)
-            ' Reads the 32-bit registry view without write access, so on 64-bit Windows the
-            ' uninstall entry is looked up where 32-bit installers write it. A missing key gives
-            ' Nothing rather than an error.
-            Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(Microsoft.Win32.RegistryHive.LocalMachine, Microsoft.Win32.RegistryView.Registry32).OpenSubKey(regKey, False)
-                If key IsNot Nothing Then
-                    Dim objFromRegValue = key.GetValue("InstallLocation")
-                    If objFromRegValue IsNot Nothing Then
-                        Dim exeFile As String = IO.Path.Combine($"{objFromRegValue.ToString}", $"{ExeName}.exe")
-                        ' An InstallLocation that points at a folder without the exe counts as not
-                        ' installed.
-                        If IO.File.Exists(exeFile) Then
-                            Return exeFile
-                        End If
-                    End If
-                End If
-            End Using
-        Catch ex As Exception
-            ' After the error is written, execution falls through to Return Nothing, leaving
-            ' Available False.
-            WriteErrorMessage(ex, True)
-        End Try
-
-        Return Nothing
     End Function
 End Class

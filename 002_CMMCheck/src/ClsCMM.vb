@@ -114,6 +114,8 @@ Public Class ClsAppGeneral
 
     Public Property AutoStartCmmMonitoring As Boolean
 
+    Public Property PcdParsing As Boolean
+
     ''' <summary>
     ''' Created on construction, so it is not Nothing unless set to Nothing later.
     ''' </summary>

@@ -61,7 +61,7 @@ Module MdlPcdSettings
             Return False
         End If
 
-        Return Integer.TryParse(Pcd_Settings.PcdVersion.AsSpan(0, 4), pcdVersionYear)
+        Return Integer.TryParse(Pcd_Settings.PcdVersion.Substring(0, 4), pcdVersionYear)
     End Function
 
     ''' <summary> Get current settings from Registry </summary>

@@ -497,4 +497,346 @@ Partial Public Class FrmFirst
             WriteErrorMessage(ex, True)
         End Try
     End Sub
+
+#Region "Artefact, tests and probes"
+
+    Private Sub CbArtType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CbArtType.SelectedIndexChanged
+        Try
+            Dim lastName As String = AppSettings.AppGeneral.UsedArtefact.Name
+            AppSettings.AppGeneral.UsedArtefact.Type = CbArtType.Text
+            Dim names As List(Of String) = App.Artefacts.Where(Function(x) CbArtType.Text.Equals(x.Type, StringComparison.OrdinalIgnoreCase)).Select(Function(x) x.Name).ToList()
+
+            ' Only the artefact with two spheres has a left and a right one.
+            Dim twoSpheres As Boolean = CbArtType.Text.Equals(App.AllOptions(2), StringComparison.OrdinalIgnoreCase)
+            TogSphRight.Visible = twoSpheres
+            LblSphRight.Visible = twoSpheres
+
+            CbArtName.DataSource = names
+            If names.Count > 0 Then
+                CbArtName.SelectedIndex = Math.Max(names.IndexOf(lastName), 0)
+            Else
+                ' Without artefacts of this type a new one of the type is current, so that the
+                ' settings can import one.
+                Artefact = New ClsArtefact With {.Type = CbArtType.Text}
+                CbArtName_SelectedIndexChanged(CbArtName, EventArgs.Empty)
+            End If
+            EnableSphRight(ChUseMP)
+        Catch ex As Exception
+            WriteErrorMessage(ex, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Loads the chosen artefact from its JSON file: sphere diameter, gauge lengths and picture follow.
+    ''' </summary>
+    Friend Sub CbArtName_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CbArtName.SelectedIndexChanged
+        Try
+            Dim artefactFile As String = GetArtefactItem(CbArtType.Text, CbArtName.Text).File
+            If artefactFile IsNot Nothing Then Artefact = JsonHandling.ReadJsonFile(Of RootArtefact)(artefactFile).Artefact
+            With AppSettings.AppGeneral.UsedArtefact
+                .Name = CbArtName.Text
+                .SNo = Artefact?.SNo
+            End With
+            ' A chosen artefact supplies the sphere diameter; without one the stored diameter is shown.
+            tboxMpNom.Text = FormatNumber(If(CbArtName.Text.Length > 0, Artefact.Sphere.CalDiam, AppSettings.AppGeneral.MpSphereDiam), 5)
+            FillDgvGauge(DgvLengths)
+            ChangePicture()
+        Catch ex As Exception
+            WriteErrorMessage(ex, True)
+        End Try
+    End Sub
+
+    Private Sub CbxArtOrientation_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxArtOrientation.SelectedIndexChanged
+        Try
+            ChangePicture()
+            If FirstFormLoaded Then AppSettings.AppGeneral.ArtefactPos = cbxArtOrientation.SelectedIndex
+        Catch ex As Exception
+            WriteErrorMessage(ex, True)
+        End Try
+    End Sub
+
+    Private Sub CbxArtOrientation_TextChanged(sender As Object, e As EventArgs) Handles cbxArtOrientation.TextChanged
+        ' No orientation shown, no picture.
+        If cbxArtOrientation.Text.Length = 0 Then SetPicArtImage(Nothing)
+    End Sub
+
+    Private Sub TogSphRight_CheckedChanged(sender As Object, e As EventArgs) Handles TogSphRight.CheckedChanged
+        Try
+            My.Settings.IOMSphRight = TogSphRight.Checked
+            LblSphRight.Text = If(TogSphRight.Checked, LngMenu(55), LngMenu(54))
+            ChangePicture()
+        Catch ex As Exception
+            WriteErrorMessage(ex, True)
+        End Try
+    End Sub
+
+    Private Sub LblSphRight_Click(sender As Object, e As EventArgs) Handles LblSphRight.Click
+        ' The caption switches the side as the toggle does.
+        If TogSphRight.Enabled Then TogSphRight.Checked = Not TogSphRight.Checked
+    End Sub
+
+    Private Sub ChUseNoGauge_CheckedChanged(sender As Object, e As EventArgs) Handles ChUseP.CheckedChanged, ChUseTHP.CheckedChanged, ChUseRONtSingle.CheckedChanged, ChUseRONtScan.CheckedChanged
+        Try
+            RemoveRtOrientationItemIfPresent()
+            With AppSettings.AppGeneral.UsePart
+                .P = ChUseP.Checked
+                .Thp = ChUseTHP.Checked
+                .RONtP = ChUseRONtSingle.Checked
+                .RONtS = ChUseRONtScan.Checked
+            End With
+            If FirstFormLoaded Then ChManAlign.Text = ChManAlignText()
+        Catch ex As Exception
+            WriteErrorMessage(ex, True)
+        End Try
+    End Sub
+
+    Private Sub ChUseGauge_CheckedChanged(sender As Object, e As EventArgs) Handles ChUseGauge.CheckedChanged
+        Try
+            RemoveRtOrientationItemIfPresent()
+            AppSettings.AppGeneral.UsePart.Gauge = ChUseGauge.Checked
+            ' The gauge tip, the zero and the lengths belong to the gauge test.
+            lblTipGauge.Visible = ChUseGauge.Checked
+            cbxTipGauge.Visible = ChUseGauge.Checked
+            ChZeroFirst.Visible = ChUseGauge.Checked
+            DgvLengths.Visible = ChUseGauge.Checked
+            If ChUseGauge.Checked Then ChZeroFirst.Checked = AppSettings.AppGeneral.UsePart.ZeroFirst
+            If FirstFormLoaded Then ChManAlign.Text = ChManAlignText()
+        Catch ex As Exception
+            WriteErrorMessage(ex, True)
+        End Try
+    End Sub
+
+    Private Sub ChUseRT_CheckedChanged(sender As Object, e As EventArgs) Handles ChUseRT.CheckedChanged
+        Try
+            AppSettings.AppGeneral.UsePart.RT = ChUseRT.Checked
+            ChRTFull.Visible = ChUseRT.Checked
+            If ChUseRT.Checked Then
+                lblTipGauge.Visible = False
+                cbxTipGauge.Visible = False
+                ChRTFull.Checked = AppSettings.AppGeneral.UsePart.RtFull
+                lastIndex = cbxArtOrientation.SelectedIndex
+                ' The rotary table test runs alone: the other tests are cleared and locked.
+                For Each check As CheckBox In GetNonRtCheckBoxes()
+                    check.Checked = False
+                    check.Enabled = False
+                Next
+                ' The rotary table position is always item 10.
+                If cbxArtOrientation.Items.Count < 11 Then cbxArtOrientation.Items.Add(LngArtPos(10))
+                cbxArtOrientation.SelectedIndex = 10
+                cbxArtOrientation.Enabled = False
+            Else
+                RemoveRtOrientationItemIfPresent()
+                cbxArtOrientation.Enabled = True
+                cbxArtOrientation.SelectedIndex = If(lastIndex <> 10, lastIndex, -1)
+                For Each check As CheckBox In GetNonRtCheckBoxes()
+                    ' The scanning tests need the scanning sensor.
+                    check.Enabled = ChbSensorScan.Checked OrElse (check IsNot ChUseTHP AndAlso check IsNot ChUseRONtScan)
+                Next
+            End If
+            If FirstFormLoaded Then ChManAlign.Text = ChManAlignText()
+        Catch ex As Exception
+            WriteErrorMessage(ex, True)
+        End Try
+    End Sub
+
+    Private Sub ChZeroFirst_CheckedChanged(sender As Object, e As EventArgs) Handles ChZeroFirst.CheckedChanged
+        AppSettings.AppGeneral.UsePart.ZeroFirst = ChZeroFirst.Checked
+    End Sub
+
+    Private Sub ChbSensorScan_CheckedChanged(sender As Object, e As EventArgs) Handles ChbSensorScan.CheckedChanged
+        Try
+            AppSettings.AppGeneral.ScanSensor = ChbSensorScan.Checked
+            ' The scanning tests need the scanning sensor; RT and MP keep them locked.
+            If Not ChbSensorScan.Checked Then
+                ChUseTHP.Checked = False
+                ChUseRONtScan.Checked = False
+            End If
+            ChUseTHP.Enabled = ChbSensorScan.Checked AndAlso Not ChUseRT.Checked AndAlso Not ChUseMP.Checked
+            ChUseRONtScan.Enabled = ChUseTHP.Enabled
+        Catch ex As Exception
+            WriteErrorMessage(ex, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A test box is enabled from several places; it stays enabled only while the routine of its test
+    ''' is in MRPath or in Routines.dll for the artefact type.
+    ''' </summary>
+    Private Sub ChboxUse_EnabledChanged(sender As Object, e As EventArgs) Handles ChUseGauge.EnabledChanged, ChUseMP.EnabledChanged, ChUseP.EnabledChanged, ChUseRONtScan.EnabledChanged, ChUseRONtSingle.EnabledChanged, ChUseRT.EnabledChanged, ChUseTHP.EnabledChanged
+        Try
+            Dim check As CheckBox = CType(sender, CheckBox)
+            Dim routines As List(Of String) = RoutineList(Artefact?.Type)
+            If Not check.Enabled OrElse routines.Count < 5 Then Exit Sub
+
+            ' The positions of RoutineList: sphere, ring, gauge, rotary table, multiprobe.
+            Dim index As Integer
+            Select Case True
+                Case check Is ChUseP, check Is ChUseTHP : index = 0
+                Case check Is ChUseRONtSingle, check Is ChUseRONtScan : index = 1
+                Case check Is ChUseGauge : index = 2
+                Case check Is ChUseRT : index = 3
+                Case Else : index = 4
+            End Select
+            Dim routine As String = Path.Combine(App.MRPath, Artefact.Type.Replace(" ", ""), routines(index))
+            If Not File.Exists(routine) AndAlso Not ExtractFile(Artefact.Type, routine) Then check.Enabled = False
+        Catch ex As Exception
+            WriteErrorMessage(ex, True)
+        End Try
+    End Sub
+
+    Private Function GetModeCheckBoxes() As CheckBox()
+        If modeCheckBoxes Is Nothing Then modeCheckBoxes = {ChUseP, ChUseTHP, ChUseRONtSingle, ChUseRONtScan, ChUseGauge, ChUseRT, ChZeroFirst, ChRTFull, ChUseMP, ChUseToolCh}
+        Return modeCheckBoxes
+    End Function
+
+    Private Function GetTestSelectionCheckBoxes() As CheckBox()
+        If testSelectionCheckBoxes Is Nothing Then testSelectionCheckBoxes = {ChUseP, ChUseTHP, ChUseRONtSingle, ChUseRONtScan, ChUseGauge, ChUseRT, ChUseMP}
+        Return testSelectionCheckBoxes
+    End Function
+
+    Private Function GetNoGaugeSelectionCheckBoxes() As CheckBox()
+        If noGaugeSelectionCheckBoxes Is Nothing Then noGaugeSelectionCheckBoxes = {ChUseP, ChUseTHP, ChUseRONtSingle, ChUseRONtScan}
+        Return noGaugeSelectionCheckBoxes
+    End Function
+
+    Private Function GetNonRtCheckBoxes() As CheckBox()
+        If nonRtCheckBoxes Is Nothing Then nonRtCheckBoxes = {ChUseP, ChUseTHP, ChUseRONtSingle, ChUseRONtScan, ChUseGauge, ChUseMP}
+        Return nonRtCheckBoxes
+    End Function
+
+    Private Function GetMpTipComboBoxes() As ComboBox()
+        If mpTipComboBoxes Is Nothing Then mpTipComboBoxes = {cbxTip1, cbxTip2, cbxTip3, cbxTip4, cbxTip5}
+        Return mpTipComboBoxes
+    End Function
+
+    ''' <summary>Sphere tip, gauge tip, then the five MP tips, in the order of the ClsLastUsed tips.</summary>
+    Private Function GetTipComboBoxes() As ComboBox()
+        If tipComboBoxes Is Nothing Then tipComboBoxes = {cbxTipSph, cbxTipGauge, cbxTip1, cbxTip2, cbxTip3, cbxTip4, cbxTip5}
+        Return tipComboBoxes
+    End Function
+
+    Private Sub RemoveRtOrientationItemIfPresent()
+        ' Item 10 is the rotary table position, offered only while the rotary table test is chosen.
+        If cbxArtOrientation.Items.Count > 10 Then cbxArtOrientation.Items.RemoveAt(10)
+    End Sub
+
+    Private Sub SetPicArtImage(image As Image)
+        PicArtOrientation.Image = image
+    End Sub
+
+    ''' <summary>
+    ''' Shows the picture of the orientation for the artefact type, its gauge material and sphere side
+    ''' (PositionPictureList). MP keeps its own picture.
+    ''' </summary>
+    Private Sub ChangePicture()
+        Try
+            If ChUseMP.Checked Then Exit Sub
+            Dim key As String = $"{CbArtType.Text}|{Artefact?.Gauge?.Material}|{My.Settings.IOMSphRight}"
+            If key <> lastPictureListKey Then
+                lastPictureList = PositionPictureList(CbArtType.Text)
+                lastPictureListKey = key
+            End If
+            ' Six pictures: X axis, Z axis, XY, XZ, space, rotary table.
+            Dim picture As Integer
+            Select Case cbxArtOrientation.SelectedIndex
+                Case 0, 1 : picture = 0
+                Case 2 : picture = 1
+                Case 3 : picture = 2
+                Case 4, 5 : picture = 3
+                Case 6 To 9 : picture = 4
+                Case 10 : picture = 5
+                Case Else : picture = -1
+            End Select
+            SetPicArtImage(If(picture < 0 OrElse lastPictureList Is Nothing, Nothing, lastPictureList(picture)))
+        Catch ex As Exception
+            WriteErrorMessage(ex, True)
+        End Try
+    End Sub
+
+    ''' <summary>Lists the probes of Dmis.Probes and chooses the last used one, else the first.</summary>
+    Private Sub FillProbes()
+        For Each box As ComboBox In GetTipComboBoxes()
+            box.Items.Clear()
+        Next
+        cbxProbe.Items.Clear()
+        cbxProbe.Items.AddRange(Dmis.Probes.Select(Function(p) CObj(p.ID)).ToArray())
+        Dim index As Integer = cbxProbe.Items.IndexOf(LastUsed.ProbeID)
+        cbxProbe.SelectedIndex = If(index < 0 AndAlso cbxProbe.Items.Count > 0, 0, index)
+    End Sub
+
+    Private Sub BtRefreshProbes_Click(sender As Object, e As EventArgs) Handles BtRefreshProbes.Click
+        Try
+            Cursor = Cursors.WaitCursor
+            Dmis.Probes = ListOfProbes()
+            FillProbes()
+        Catch ex As Exception
+            WriteErrorMessage(ex, True)
+        Finally
+            Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The tips of the chosen probe fill the sphere, gauge and MP tip boxes; each box gets its last used
+    ''' tip back when the probe has it, else the first tip.
+    ''' </summary>
+    Private Sub CbxProbe_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxProbe.SelectedIndexChanged
+        Try
+            LastUsed.ProbeID = cbxProbe.Text
+            Dim tips As List(Of Tip) = If(Dmis.Probes.FirstOrDefault(Function(p) p.ID = cbxProbe.Text)?.Tips, New List(Of Tip))
+            currentTipNicknames = tips.Select(Function(t) t.Nick).ToArray()
+            Dim items As Object() = tips.Select(Function(t) CObj(t.ID)).ToArray()
+            Dim lastTips As String() = {LastUsed.Tip1, LastUsed.Tip2, LastUsed.MpTip1, LastUsed.MpTip2, LastUsed.MpTip3, LastUsed.MpTip4, LastUsed.MpTip5}
+            Dim boxes As ComboBox() = GetTipComboBoxes()
+            For i As Integer = 0 To boxes.Length - 1
+                boxes(i).Items.Clear()
+                boxes(i).Items.AddRange(items)
+                If items.Length > 0 Then boxes(i).SelectedItem = If(items.Contains(lastTips(i)), lastTips(i), items(0))
+            Next
+        Catch ex As Exception
+            WriteErrorMessage(ex, True)
+        End Try
+    End Sub
+
+    Private Sub CbxTipSph_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxTipSph.SelectedIndexChanged
+        Try
+            LastUsed.Tip1 = cbxTipSph.Text
+            My.Settings.LastTip1 = cbxTipSph.Text
+            ' A tip named with both T and A angles sits on a wrist.
+            If cbxTipSph.Text.Length > 0 Then My.Settings.Wrist = cbxTipSph.Text.Contains("T") AndAlso cbxTipSph.Text.Contains("A")
+            If FirstFormLoaded Then ChManAlign.Text = ChManAlignText()
+        Catch ex As Exception
+            WriteErrorMessage(ex, True)
+        End Try
+    End Sub
+
+    Private Sub CbxTipGauge_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxTipGauge.SelectedIndexChanged
+        Try
+            LastUsed.Tip2 = cbxTipGauge.Text
+            My.Settings.LastTip2 = cbxTipGauge.Text
+            If FirstFormLoaded Then ChManAlign.Text = ChManAlignText()
+        Catch ex As Exception
+            WriteErrorMessage(ex, True)
+        End Try
+    End Sub
+
+    Private Sub CbxTipMP_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxTip1.SelectedIndexChanged, cbxTip2.SelectedIndexChanged, cbxTip3.SelectedIndexChanged, cbxTip4.SelectedIndexChanged, cbxTip5.SelectedIndexChanged
+        Try
+            With LastUsed
+                Select Case True
+                    Case sender Is cbxTip1 : .MpTip1 = cbxTip1.Text : My.Settings.MPTip1 = .MpTip1
+                    Case sender Is cbxTip2 : .MpTip2 = cbxTip2.Text : My.Settings.MPTip2 = .MpTip2
+                    Case sender Is cbxTip3 : .MpTip3 = cbxTip3.Text : My.Settings.MPTip3 = .MpTip3
+                    Case sender Is cbxTip4 : .MpTip4 = cbxTip4.Text : My.Settings.MPTip4 = .MpTip4
+                    Case sender Is cbxTip5 : .MpTip5 = cbxTip5.Text : My.Settings.MPTip5 = .MpTip5
+                End Select
+            End With
+            If FirstFormLoaded Then ChManAlign.Text = ChManAlignText()
+        Catch ex As Exception
+            WriteErrorMessage(ex, True)
+        End Try
+    End Sub
+
+#End Region
+
 End Class

@@ -316,7 +316,7 @@ Partial Public Class FrmFirst
     ''' only switches timers through TimerSetzen, so the real work runs in timer ticks on the form's
     ''' thread.
     ''' </summary>
-    Private Sub PCDEvents_OnEndExecution(ByVal PartProg As PCDLRN.PartProgram, ByVal TerminationType As Integer)
+    Private Sub PCDEvents_OnEndExecution(ByVal PartProg As PCDLRN.PartProgram, ByVal TerminationType As Integer) Handles PCDEvents.OnEndExecution
         Dim mustInvoke As Boolean = True
         Try
             Dim cancelled As Boolean = PartProg.ExecutionWasCancelled
@@ -472,6 +472,8 @@ Partial Public Class FrmFirst
     End Sub
     Private Async Sub FrmFirst_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         Try
+            ' The update check reports to the window, so it starts once the window is shown.
+            Dim updateCheck As Task = RunUpdateCheckAsync()
             If ClearRoutinesOnShown Then
                 Dim fTypes() As String = {".FORM"}
                 btnMeas.Enabled = False
@@ -484,7 +486,7 @@ Partial Public Class FrmFirst
         Finally
             ' Runs even when clearing fails, so the button state always follows the license and
             ' whether the measuring software is running.
-            btnMeas.Enabled = LicenseValid AndAlso PcdIsRunning
+            btnMeas.Enabled = LicenseValid.Valid AndAlso PcdIsRunning
         End Try
 
     End Sub
@@ -500,5 +502,91 @@ Partial Public Class FrmFirst
 
     End Function
 
+    Private Async Sub BtDownload_MouseDown(sender As Object, e As MouseEventArgs) Handles BtDownload.MouseDown
+
+        ' Only the left button starts a download.
+        If e.Button <> MouseButtons.Left Then Return
+
+        Try
+            If updater IsNot Nothing AndAlso updater.UpdateAvailable Then
+
+                Await updater.DownloadUpdateAsync(Me, Nothing, Nothing)
+
+                If updater.DownloadComplete Then
+                    TlpUpdate.Visible = False
+                End If
+            End If
+        Catch ex As Exception
+            WriteErrorMessage(ex, False)
+        Finally
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' True when the working, routine, temporary and output folders exist or can be made, and a file
+    ''' can be written in each.
+    ''' </summary>
+    Private Function WorkingPathRights() As Boolean
+        Dim folder As String = App.WorkingPath
+        Try
+            For Each folder In {App.WorkingPath, App.MRPath, TempFolder, My.Settings.OutputPath}
+                IO.Directory.CreateDirectory(folder)
+                Dim testFile As String = IO.Path.Combine(folder, IO.Path.GetRandomFileName())
+                IO.File.WriteAllText(testFile, String.Empty)
+                IO.File.Delete(testFile)
+            Next
+            Return True
+        Catch ex As UnauthorizedAccessException
+            ShowErrorMessage(ex, IO.Path.Combine(folder, "CmmCheck"), True)
+        Catch ex As Exception
+            WriteErrorMessage(ex, True)
+        End Try
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Adds the results of the routine that just ended to the run's output file (OutputFileName): the
+    ''' routine writes them beside itself into text files named after it (e.g. Sphere_Results.txt), one
+    ''' "field;value" line each with the field names of OutputLabels. The first routine of a run also
+    ''' writes the run's header. Result files are removed once read, so each counts once.
+    ''' </summary>
+    Private Sub WriteOutputFile(orientation As ComboBox)
+        Try
+            Dim routineFolder As String = IO.Path.GetDirectoryName(PCD.Part.FullName)
+            Dim routineName As String = IO.Path.GetFileNameWithoutExtension(PCD.Part.FullName)
+            If Not GetTxtFiles(routineFolder) Then Exit Sub
+
+            Dim lines As New List(Of String)
+            If Not IO.File.Exists(OutputFileName) Then
+                With AppSettings.CMM.CmmAttributes
+                    lines.AddRange({
+                        $"{OutputLabels.tDateTime};{Date.Now:yyyy-MM-dd HH:mm:ss}",
+                        $"{OutputLabels.tArtefactType};{Artefact.Type}",
+                        $"{OutputLabels.tArtefactID};{Artefact.SNo}",
+                        $"{OutputLabels.tGaugeMaterial};{Artefact.Gauge?.Material}",
+                        $"{OutputLabels.tCmm};{AppSettings.CMM}",
+                        $"{OutputLabels.tFwVersion};{ .Firmware}",
+                        $"{OutputLabels.tSensorType};{ .Sensor}",
+                        $"{OutputLabels.tSoftwareVersion};{PcdVersion}",
+                        $"{OutputLabels.tTempCompMode};{Pcd_Settings.TempComp}",
+                        $"{OutputLabels.tArtefactLocation};{orientation.Text}"})
+                    If AppSettings.AppGeneral.UsePart.RT Then lines.AddRange({$"{OutputLabels.tRtTyp};{ .RotaryTable}", $"{OutputLabels.tRtSN};{ .RotaryTableSNo}"})
+                End With
+            End If
+            lines.Add($"{OutputLabels.tPartProgramName};{routineName}")
+            For Each resultFile As String In IO.Directory.GetFiles(routineFolder, routineName & "*.txt")
+                lines.AddRange(IO.File.ReadAllLines(resultFile).Where(Function(line) line.Trim().Length > 0))
+                IO.File.Delete(resultFile)
+                ResultsFileCount += 1
+            Next
+            IO.File.AppendAllLines(OutputFileName, lines)
+        Catch ex As Exception
+            WriteErrorMessage(ex, True)
+        End Try
+    End Sub
+
+    Private Sub BtClose_MouseDown(sender As Object, e As MouseEventArgs) Handles BtClose.MouseDown
+        TlpUpdate.Visible = False
+    End Sub
 
 End Class

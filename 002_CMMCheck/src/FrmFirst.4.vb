@@ -378,26 +378,6 @@ Partial Public Class FrmFirst
         End Try
     End Function
 
-    Private Async Sub BtDownload_MouseDown(sender As Object, e As MouseEventArgs) Handles BtDownload.MouseDown
-
-        ' Only the left button starts a download.
-        If e.Button <> MouseButtons.Left Then Return
-
-        Try
-            If updater IsNot Nothing AndAlso updater.UpdateAvailable Then
-
-                Await updater.DownloadUpdateAsync(Me, Nothing, Nothing)
-
-                If updater.DownloadComplete Then
-                    TlpUpdate.Visible = False
-                End If
-            End If
-        Catch ex As Exception
-            WriteErrorMessage(ex, False)
-        Finally
-        End Try
-    End Sub
-
 #End Region
 
 End Class

@@ -75,19 +75,78 @@ Partial Public Class FrmFirst
     ''' </summary>
     Private WithEvents PCDEvents As PCDLRN.ApplicationObjectEvents
 
-    Public Sub New()
+#Region "Menus"
 
-        ' App is created before InitializeComponent, so it already exists when the designer code
-        ' runs.
-        App = New ClsApplication() With {
-            .IsBeta = False
-            }
-
-        ' Dieser Aufruf ist für den Designer erforderlich.
-        InitializeComponent()
-
-        ' Fügen Sie Initialisierungen nach dem InitializeComponent()-Aufruf hinzu.
-
+    Private Sub EinstellungenMenu_Click(sender As Object, e As EventArgs) Handles EinstellungenMenu.Click
+        Hide()
+        FrmSettings.Show()
     End Sub
+
+    Private Sub MessparamMenu_Click(sender As Object, e As EventArgs) Handles MessparamMenu.Click
+        Hide()
+        FrmMeasParam.Show()
+    End Sub
+
+    Private Sub InfoUeberMenu_Click(sender As Object, e As EventArgs) Handles InfoUeberMenu.Click
+        Hide()
+        FrmInfo.Show()
+    End Sub
+
+    Private Sub LizenzinfoMenu_Click(sender As Object, e As EventArgs) Handles LizenzinfoMenu.Click
+        Try
+            ' The main window stays hidden while the licence information is shown.
+            Hide()
+            AppInformations = AllLicenseInformations(AppInformations)
+            Call New Engine_PCDLRN.License().ShowLicenseInformations(AppInformations)
+        Catch ex As Exception
+            WriteErrorMessage(ex, True)
+        Finally
+            Show()
+        End Try
+    End Sub
+
+    Private Sub ManualMenu_Click(sender As Object, e As EventArgs) Handles ManualMenu.Click
+        OpenManual()
+    End Sub
+
+    Private Sub FrmFirst_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.F1 Then OpenManual()
+    End Sub
+
+    Private Sub ReleaseNotesMenu_Click(sender As Object, e As EventArgs) Handles ReleaseNotesMenu.Click
+        OpenDocument("Release Notes.pdf")
+    End Sub
+
+    Private Sub IdeaCenterMenu_Click(sender As Object, e As EventArgs) Handles IdeaCenterMenu.Click
+        OpenDocument("Idea Center.url")
+    End Sub
+
+    ''' <summary>Opens a document of the .Docs folder beside the program, as the manual is opened.</summary>
+    Private Sub OpenDocument(fileName As String)
+        Try
+            Process.Start(New ProcessStartInfo(IO.Path.Combine(Application.StartupPath, ".Docs", fileName)) With {.UseShellExecute = True}).Dispose()
+        Catch ex As Exception
+            WriteErrorMessage(ex, True)
+        End Try
+    End Sub
+
+    ''' <summary>A language item loads its language file and keeps the language for the next start.</summary>
+    Private Sub MenuLanguage_Click(sender As Object, e As EventArgs)
+        Try
+            Dim index As Integer = cbxArtOrientation.SelectedIndex
+            For Each item As ToolStripMenuItem In languageMenuMap.Values
+                item.Checked = False
+            Next
+            SpracheLaden(languageByMenuName(CType(sender, ToolStripMenuItem).Name))
+            ' The orientations are loaded again; the rotary table one stays only with its test.
+            If Not ChUseRT.Checked Then RemoveRtOrientationItemIfPresent()
+            cbxArtOrientation.SelectedIndex = If(index < cbxArtOrientation.Items.Count, index, -1)
+            ChManAlign.Text = ChManAlignText()
+        Catch ex As Exception
+            WriteErrorMessage(ex, True)
+        End Try
+    End Sub
+
+#End Region
 
 End Class

@@ -194,7 +194,7 @@ Partial Public Class FrmSettings
             Dim artefactPath As String
             artefactPath = If(SpecificationCheck.Available, SpecificationCheck.WorkingPath, CmmMonitoring.ArtefactPath)
             Using OpenFileDialog As New OpenFileDialog With {
-                .Filter = "ACDX Artefact files (*.acdx)|*.acdx",
+                .Filter = "ACDX Artefact files (*.acdx)|*.acdx|AFM Artefact files (*.xml)|*.xml",
                 .CheckFileExists = True,
                 .RestoreDirectory = True,
                 .Multiselect = False,

@@ -223,8 +223,8 @@ Partial Public Class FrmSettings
 
     Private Sub BtArtefactPath_Click(sender As Object, e As EventArgs) Handles BtArtefactPath.Click
         Try
-            Dim objSaveFile As New OpenFolderDialog With {
-                .InitialDirectory = My.Settings.ArtefactPath
+            Dim objSaveFile As New FolderBrowserDialog With {
+                .SelectedPath = My.Settings.ArtefactPath
             }
 
             If objSaveFile.ShowDialog = DialogResult.OK Then
@@ -239,8 +239,8 @@ Partial Public Class FrmSettings
 
     Private Sub BtOutputPath_Click(sender As Object, e As EventArgs) Handles BtOutputPath.Click
         Try
-            Dim objSaveFile As New OpenFolderDialog With {
-                .InitialDirectory = My.Settings.OutputPath
+            Dim objSaveFile As New FolderBrowserDialog With {
+                .SelectedPath = My.Settings.OutputPath
             }
 
             If objSaveFile.ShowDialog = DialogResult.OK Then

@@ -190,8 +190,8 @@ Public Class FrmTcpDiag
 
             ' Error may be Nothing as well as empty, so both are checked.
             If conn.Error IsNot Nothing AndAlso conn.Error.Count > 0 Then
-                For Each err In conn.Error
-                    Log($"[ERROR] {err}")
+                For Each errorText In conn.Error
+                    Log($"[ERROR] {errorText}")
                 Next
             End If
 

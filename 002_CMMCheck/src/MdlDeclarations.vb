@@ -35,7 +35,7 @@ Friend Module MdlDeclarations
     ''' Read once when the module is first used.
     ''' </summary>
     Private ReadOnly FileInfo As FileVersionInfo = FileVersionInfo.GetVersionInfo(System.Windows.Forms.Application.ExecutablePath)
-    Public LicenseValid As LicenseInfos
+    Public LicenseValid As New LicenseInfos
     Public LicenseVersion As Integer = FileVersionInfo.GetVersionInfo(System.Windows.Forms.Application.ExecutablePath).FileMajorPart
     Public SupportedVersion As String = "2023.2"
     ' AppVersion

@@ -208,7 +208,7 @@ Module MdlEnvironment
       End If
       If detectedMachine.Equals("IPlusPlus", StringComparison.OrdinalIgnoreCase) Then
         cmm.GetCmmFromController = False
-        cmm.Controller = If(startupLog.Contains("HexMF dll loaded = TRUE", StringComparison.OrdinalIgnoreCase), "hexmf", "iplusplus")
+        cmm.Controller = If(startupLog.IndexOf("HexMF dll loaded = TRUE", StringComparison.OrdinalIgnoreCase) >= 0, "hexmf", "iplusplus")
         Return "I++"
       End If
 
@@ -323,7 +323,7 @@ Module MdlEnvironment
   ''' The display names are the lookup keys for GetConnectionConfig. LEITZ and "I++ (Standard)"
   ''' share the same address and port.
   ''' </summary>
-  Public Function GetPredefinedConnectionConfigs() As List(Of ValueTuple(Of String, String, Integer))
+  Public Function GetPredefinedConnectionConfigs() As List(Of (Name As String, Ip As String, Port As Integer))
     Dim configs As New List(Of ValueTuple(Of String, String, Integer))
     ' Add more configurations as needed
     configs.Add(("LEITZ", "192.9.200.10", 2003))

@@ -371,7 +371,7 @@ Module MdlLanguage
     ''' </summary>
     Public Function SpracheLizenzVariante() As String
         Try
-            Select Case LicenseInfo.Volume
+            Select Case LicenseValid.Volume
                 Case CStr(1)
                     cUeber = LngInfoAbout(12)
                 Case CStr(2)
@@ -392,7 +392,7 @@ Module MdlLanguage
     ''' </summary>
     Public Function SpracheLizenzArt() As String
         Try
-            Select Case LicenseInfo.Type
+            Select Case LicenseValid.Type
                 Case CStr(1)
                     cUeber = LngInfoAbout(15)
                 Case CStr(2)
@@ -411,10 +411,10 @@ Module MdlLanguage
         Try
             ' Only the literal "unbegrenzt", compared ignoring case, is translated, using entry
             ' 17. Any other expiry value is shown unchanged.
-            If LicenseInfo.ExpiryDate.Equals("unbegrenzt", StringComparison.OrdinalIgnoreCase) Then
+            If LicenseValid.ExpiryDate.Equals("unbegrenzt", StringComparison.OrdinalIgnoreCase) Then
                 cUeber = LngInfoAbout(17)
             Else
-                cUeber = LicenseInfo.ExpiryDate
+                cUeber = LicenseValid.ExpiryDate
             End If
             Return cUeber
         Catch ex As Exception

@@ -112,7 +112,7 @@ Module MdlPCDMIS
                 Return False
             End If
             Dmis = New ClsPCDMIS With {
-                .Probes = ListOfProbes(False)
+                .Probes = ListOfProbes()
             }
             If Dmis.Probes.Count <= 0 Then
                 Dim message As String = "You have to create the first probe on the CMM!"
@@ -135,7 +135,7 @@ Module MdlPCDMIS
     ''' is created in MRPath, which defaults to Routines under WorkingPath. Returns whether a part
     ''' program is then active.
     ''' </summary>
-    Private Function IsRoutineOpen(refresh As Boolean) As Boolean
+    Friend Function IsRoutineOpen(Optional refresh As Boolean = False) As Boolean
 
         Try
             PCD.App = CType(GetObject(, "PCDLRN.Application"), PCDLRN.Application)
@@ -191,92 +191,6 @@ Module MdlPCDMIS
         End Try
 
         Return False
-
-    End Function
-
-    ''' <summary>
-    ''' For the Maestro type, the connector is tried first and Probes.txt second. PC-DMIS is asked
-    ''' only when both give nothing. Probes without any tip are left out, and a tip without a
-    ''' nickname takes its ID.
-    ''' </summary>
-    Public Function ListOfProbes(refresh As Boolean) As List(Of ClsProbe)
-
-        ' Visibility is captured before the routine is opened so the Finally block can restore it.
-        ' With no application it counts as False.
-        Dim visible = PCD.App?.Visible
-        Dim value = visible.GetValueOrDefault()
-        Try
-            If AppSettings.CMM.CmmAttributes.Type.StartsWith("Maestro", StringComparison.OrdinalIgnoreCase) Then
-                ' First try LORROTIXHexMFConnector (most reliable)
-                Try
-                    ' Waits synchronously on the async load. An exception is logged and the
-                    ' fallbacks follow.
-                    Dim ret = LoadMaestroProbesAsync(CancellationToken.None).GetAwaiter().GetResult()
-                    If ret IsNot Nothing AndAlso ret.Count > 0 Then Return ret
-                Catch exMaestro As Exception
-                    WriteErrorMessage(exMaestro)
-                End Try
-                ' Fallback: Probes.txt (if PC-DMIS exporter has written it)
-                Dim probesFilePath = Path.Combine(App.WorkingPath, "Probes.txt")
-                If File.Exists(probesFilePath) Then Return GetPcdProbesFromFile(probesFilePath)
-            End If
-
-            If IsRoutineOpen(refresh) Then
-                PCD.Probes = PCD.Part?.Probes
-                PCD.Probes.Visible = False
-                Dim sLoadProbe1 As String = ""
-                PCD.Cmds = PCD.Part.Commands
-                ' PC-DMIS collections start at 1. Only the first load-probe command is used.
-                For i = 1 To PCD.Cmds.Count
-                    PCD.Cmd = PCD.Cmds.Item(i)
-                    If PCD.Cmd Is Nothing Then Continue For
-                    If PCD.Cmd.IsLoadProbe Then
-                        sLoadProbe1 = PCD.Cmd.GetText(PCDLRN.ENUM_FIELD_TYPES.FILE_NAME, 0)
-                        Exit For
-                    End If
-                Next
-                Dim probesTemp As New List(Of ClsProbe)
-                For j = 1 To PCD.Probes.Count
-                    PCD.Probe = PCD.Probes.Item(j)
-                    PCD.Tips = PCD.Probe.Tips
-                    Dim pcdProbe As New ClsProbe With {
-                        .ID = PCD.Probe.Name,
-                        .Tips = New List(Of Tip)
-                    }
-                    For k = 1 To PCD.Tips.Count
-                        PCD.Tip = PCD.Tips.Item(k)
-                        If PCD.Tip Is Nothing Then Continue For
-                        Dim pcdTip As New Tip With {
-                            .ID = PCD.Tip.ID,
-                            .Diam = PCD.Tip.diam,
-                            .Nick = PCD.Tip.Nickname
-                        }
-                        If String.IsNullOrEmpty(pcdTip.Nick) Then pcdTip.Nick = pcdTip.ID
-                        pcdProbe.Tips.Add(pcdTip)
-                    Next
-                    If pcdProbe.Tips.Count > 0 Then probesTemp.Add(pcdProbe)
-                Next
-                PCD.Probe = CType(PCD.Cmds.Item(sLoadProbe1), PCDLRN.probe)
-
-                If DebugMode = True Then WriteLogFile({$"Probes count: {probesTemp.Count}"}, NameOf(ListOfProbes))
-                Return probesTemp
-            End If
-        Catch ex As Exception
-            WriteErrorMessage(ex)
-        Finally
-            ' Runs on every exit, including the early Maestro returns, and quits whichever part
-            ' program PCD.Part holds at that moment.
-            If PCD.Part IsNot Nothing Then
-                Try
-                    PCD.Part.Quit()
-                    PCD.App.Visible = value
-                Catch ex As Exception
-                    WriteErrorMessage(ex, False)
-                End Try
-            End If
-        End Try
-
-        Return New List(Of ClsProbe)
 
     End Function
 
@@ -358,165 +272,6 @@ Module MdlPCDMIS
         End Try
 
         Return "LEITZ"
-
-    End Function
-
-    ''' <summary>
-    ''' Asks the controller for CMMTYP only while GetCmmFromController is set, and the interface
-    ''' selects address and port. A failed connection clears that flag, so later calls use the
-    ''' stored attributes.
-    ''' </summary>
-    Public Function CurrentCmm() As CmmAttributes
-
-        Dim answer As String = Nothing
-        Dim port As Integer
-
-        Try
-            If AppSettings.CMM.CmmAttributes.GetCmmFromController = True Then
-                Dim attributes As CmmAttributes = AppSettings.CMM.CmmAttributes
-                With attributes
-                    Dim ipAddress As String = Nothing
-                    Select Case .Interface
-                        Case "LEITZ", "I++"
-                            ipAddress = "192.9.200.10"
-                            port = 2003
-                        Case "FDC"
-                            ipAddress = "100.0.0.1"
-                            port = 1235
-                    End Select
-                    If Not String.IsNullOrEmpty(ipAddress) Then
-                        Dim c As New TcpIpConnect(ipAddress, port, "CMMTYP")
-                        If c.Error.Count <= 0 Then
-                            answer = c.Answer
-                        Else ' The TCP connection is not possible
-                            AppSettings.CMM.CmmAttributes.GetCmmFromController = False
-                        End If
-                    End If
-                    If DebugMode = True Then
-                        WriteLogFile(
-                            {$"Machine interface: {.Interface}",
-                            $"Current CMMTYP: {answer}"},
-                            NameOf(CurrentCmm))
-                    End If
-                    If Not String.IsNullOrEmpty(answer) Then
-                        ' The answer is split on spaces and commas. Token 2 is the serial number
-                        ' and token 4 the firmware without a leading V. Nine tokens give the size
-                        ' from tokens 5 to 7, ten tokens from 6 to 8, and other counts keep the
-                        ' stored size.
-                        Dim strArray As String() = answer.Split({" ", ","}, StringSplitOptions.RemoveEmptyEntries).ToArray()
-                        If strArray.Length > 0 Then
-                            If strArray.Length > 2 Then .SNo = strArray(2)
-                            If strArray.Length > 4 Then .Firmware = strArray(4)
-                            If .Firmware.StartsWith("V"c) Then .Firmware = .Firmware.Substring(1)
-                            Select Case strArray.Length
-                                Case 9
-                                    .Size = $"{strArray(5)}-{strArray(6)}-{strArray(7)}"
-                                Case 10
-                                    .Size = $"{strArray(6)}-{strArray(7)}-{strArray(8)}"
-                            End Select
-                            If DebugMode Then
-                                WriteLogFile(
-                                    {$"Machine SNo: {.SNo}",
-                                     $"Machine size: {.Size}",
-                                     $"Machine firmware: {.Firmware}"},
-                                NameOf(CurrentCmm))
-                            End If
-                            Return attributes
-                        End If
-                    End If
-                End With
-            End If
-        Catch ex As Exception
-            WriteErrorMessage(ex)
-        End Try
-
-        Return AppSettings.CMM.CmmAttributes
-
-    End Function
-
-    ''' <summary>
-    ''' Sets every load-probe command before the first SET_ACTIVE_TIP to the last used probe, then
-    ''' sets that tip command, refreshes and returns True. Returns False when the routine has no tip
-    ''' command. Later load-probe commands stay unchanged.
-    ''' </summary>
-    Public Function SetProbeAndTip(sTip As String) As Boolean
-
-        Try
-            PCD.Part = PCD.App.ActivePartProgram
-            If PCD.Part IsNot Nothing Then
-                PCD.Cmds = PCD.Part.Commands
-
-                For i = 1 To PCD.Cmds.Count
-                    PCD.Cmd = PCD.Cmds.Item(i)
-                    Select Case PCD.Cmd.Type
-                        Case PCDLRN.OBTYPE.SET_ACTIVE_TIP
-                            PCD.Cmd.PutText(sTip, PCDLRN.ENUM_FIELD_TYPES.REF_ID, 0)
-                            PCD.Part.RefreshPart()
-                            Return True
-                        Case PCDLRN.OBTYPE.GET_PROBE_DATA
-                            PCD.Cmd.PutText(LastUsed.ProbeID, PCDLRN.ENUM_FIELD_TYPES.FILE_NAME, 0)
-                    End Select
-                Next
-            End If
-        Catch ex As Exception
-            WriteErrorMessage(ex)
-        End Try
-
-        Return False
-
-    End Function
-
-    ''' <summary>
-    ''' Sets the first three SET_ACTIVE_TIP commands to sTip and returns True as soon as the third
-    ''' is reached. A routine with fewer than three returns False, but its changes remain.
-    ''' </summary>
-    Public Function SetProbeAndTipMP(sPrb As String, sTip As String, sUnloadPrb As String) As Boolean
-        Dim useTurntable As Boolean = True
-
-        Try
-            PCD.Part = PCD.App.ActivePartProgram
-            If PCD.Part IsNot Nothing Then
-                PCD.Cmds = PCD.Part.Commands
-                Dim c, t As Integer
-                c = 0
-                t = 0
-                For i = 1 To PCD.Cmds.Count
-                    PCD.Cmd = PCD.Cmds.Item(i)
-                    Select Case PCD.Cmd.Type
-                        Case PCDLRN.OBTYPE.SET_ACTIVE_TIP
-                            t += 1
-                            If t < 4 Then
-                                ' Black probes has only 3 stylus (Tip-Ids: 1,2,3)
-                                PCD.Cmd.PutText(sTip, PCDLRN.ENUM_FIELD_TYPES.REF_ID, 0)
-                            End If
-                        Case PCDLRN.OBTYPE.GET_PROBE_DATA
-
-                            ' With the tool changer in use, load-probe commands alternate: the
-                            ' 1st, 3rd and so on get sPrb, and the 2nd, 4th and so on get
-                            ' sUnloadPrb. Without it every one gets sPrb. Only commands before the
-                            ' third tip command are changed.
-                            Select Case AppSettings.AppGeneral.UsePart.TCh
-                                Case useTurntable
-                                    c += 1
-                                    If c Mod 2 = 0 Then
-                                        PCD.Cmd.PutText(sUnloadPrb, PCDLRN.ENUM_FIELD_TYPES.FILE_NAME, 0)
-                                    Else
-                                        PCD.Cmd.PutText(sPrb, PCDLRN.ENUM_FIELD_TYPES.FILE_NAME, 0)
-                                    End If
-                                Case Else
-                                    PCD.Cmd.PutText(sPrb, PCDLRN.ENUM_FIELD_TYPES.FILE_NAME, 0)
-                            End Select
-                    End Select
-
-                    If t = 3 Then Return True
-                Next
-
-            End If
-        Catch ex As Exception
-            WriteErrorMessage(ex)
-        End Try
-
-        Return False
 
     End Function
 
@@ -737,7 +492,7 @@ Module MdlPCDMIS
 
                         Case "TOOLCH" : DoIt(FlowCtlCmd.GetLeftSideOfExpression, 0, Convert.ToInt32(param.UsePart.TCh))
 
-                        Case "MEAS_ZERO" : DoIt(FlowCtlCmd.GetLeftSideOfExpression, 0, Convert.ToInt32(param.ZeroFirst))
+                        Case "MEAS_ZERO" : DoIt(FlowCtlCmd.GetLeftSideOfExpression, 0, Convert.ToInt32(param.UsePart.ZeroFirst))
                         Case "SCANPH" : DoIt(FlowCtlCmd.GetLeftSideOfExpression, 0, Convert.ToInt32(AppSettings.AppGeneral.ScanSensor))
                         Case "MATERIAL" : DoIt(FlowCtlCmd.GetLeftSideOfExpression, 0, actArt.Gauge.Material)
 
@@ -956,61 +711,6 @@ Module MdlPCDMIS
         End Try
 
         Return False
-
-    End Function
-
-    ''' <summary>
-    ''' Maps each connector probe to a ClsProbe whose tips carry only their name, with no diameter
-    ''' or nickname. A probe's ID is its assembly name, or its Id when that is empty. If the
-    ''' connector does not report a connection, the result is an empty list rather than an error.
-    ''' </summary>
-    Public Async Function LoadMaestroProbesAsync(cancellationToken As CancellationToken) As Task(Of List(Of ClsProbe))
-
-        Dim connector As New LORROTIX.HexMFConnector()
-        Dim result As List(Of ClsProbe) = Nothing
-        Dim failure As Exception = Nothing
-
-        ' The failure is held and rethrown after disposal because Visual Basic does not allow
-        ' Await inside Catch or Finally, so the connector is disposed on both paths.
-        Try
-            Await connector.ConnectAsync(cancellationToken).ConfigureAwait(False)
-            If connector.IsConnected Then
-                Dim probes As IReadOnlyList(Of LORROTIX.Probe) = Await connector.LoadProbesAsync(LORROTIX.ProbeLoadOptions.None, cancellationToken).ConfigureAwait(False)
-                result = probes.Select(Function(p) New ClsProbe With {
-                    .ID = If(Not String.IsNullOrEmpty(p.AssemblyName), p.AssemblyName, p.Id),
-                    .Tips = p.Tips.Select(Function(t) New Tip With {.ID = t.Name}).ToList()
-                }).ToList()
-            End If
-        Catch ex As Exception
-            failure = ex
-        End Try
-
-        Await connector.DisposeAsync().ConfigureAwait(False)
-
-        ' ExceptionDispatchInfo rethrows the captured exception with its original stack trace
-        ' instead of a new one from this line.
-        If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
-
-        Return If(result, New List(Of ClsProbe))
-
-    End Function
-
-    ''' <summary>
-    ''' Tries the Maestro connector, then runs ListOfProbes on the thread pool, which for the
-    ''' Maestro type tries the connector again. The token only prevents the task from starting.
-    ''' </summary>
-    Public Async Function ListOfProbesAsync(refresh As Boolean, Optional cancellationToken As CancellationToken = Nothing) As Task(Of List(Of ClsProbe))
-
-        If AppSettings.CMM.CmmAttributes.Type.StartsWith("Maestro", StringComparison.OrdinalIgnoreCase) Then
-            Try
-                Dim ret = Await LoadMaestroProbesAsync(cancellationToken).ConfigureAwait(False)
-                If ret IsNot Nothing AndAlso ret.Count > 0 Then Return ret
-            Catch ex As Exception
-                WriteErrorMessage(ex)
-            End Try
-        End If
-
-        Return Await Task.Run(Function() ListOfProbes(refresh), cancellationToken).ConfigureAwait(False)
 
     End Function
 

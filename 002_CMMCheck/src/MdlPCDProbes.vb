@@ -16,8 +16,8 @@ Module MdlPcdProbes
         Try
 
             With AppSettings.CMM.CmmAttributes
-                If .Interface.Equals("I++", StringComparison.OrdinalIgnoreCase) AndAlso
-                   .Controller.Equals("hexmf", StringComparison.OrdinalIgnoreCase) Then
+                If .Interface?.Equals("I++", StringComparison.OrdinalIgnoreCase) AndAlso
+                   .Controller?.Equals("hexmf", StringComparison.OrdinalIgnoreCase) Then
                     Try
                         If DebugMode Then WriteLogFile({"Try load probes from HexMF..."}, "ListOfProbes")
 
@@ -32,6 +32,11 @@ Module MdlPcdProbes
                     Catch ex As Exception
                         'HexMF failed -> get probes from PcdParser
                     End Try
+                End If
+                If .Type?.StartsWith("Maestro", StringComparison.OrdinalIgnoreCase) Then
+                    ' Fallback: Probes.txt (if PC-DMIS exporter has written it)
+                    Dim probesFilePath = IO.Path.Combine(App.WorkingPath, "Probes.txt")
+                    If IO.File.Exists(probesFilePath) Then Return GetPcdProbesFromFile(probesFilePath)
                 End If
             End With
 
@@ -285,14 +290,13 @@ Module MdlPcdProbes
             End If
         Catch ex As Exception
             firstError = ex
-        Finally
-            Try
-                Await connector.DisposeAsync().ConfigureAwait(False)
-            Catch ex As Exception
-                ' A dispose error is kept only if connecting or loading did not already fail, so
-                ' the first failure is the one reported.
-                If firstError Is Nothing Then firstError = ex
-            End Try
+        End Try
+        Try
+            Await connector.DisposeAsync().ConfigureAwait(False)
+        Catch ex As Exception
+            ' A dispose error is kept only if connecting or loading did not already fail, so
+            ' the first failure is the one reported.
+            If firstError Is Nothing Then firstError = ex
         End Try
 
         ' IO, cancellation and timeout errors become an empty list, so ListOfProbes falls back

@@ -522,6 +522,13 @@ Public Module MdlXML
         Return New ClsArtefact
     End Function
     ''' <summary>
+    ''' Reads an artefact file of the artefact vendor: an AFM artefact XML, else an ACDX file.
+    ''' </summary>
+    Public Function ReadElteroArtefact(Of T As New)(artefactFile As String, Optional saveDefault As Boolean = False) As ClsArtefact
+        If Path.GetExtension(artefactFile).Equals(".xml", StringComparison.OrdinalIgnoreCase) Then Return ReadAfmArtefact(Of T)(artefactFile, saveDefault)
+        Return ReadEumetronArtefact(Of T)(artefactFile, saveDefault)
+    End Function
+    ''' <summary>
     ''' Reads an AFM artefact XML with one ArtifactObject per sphere, ring or step gauge. Same
     ''' return and saveDefault rules as ReadEumetronArtefact.
     ''' </summary>
@@ -676,6 +683,54 @@ Public Module MdlXML
             ' Unmatched types keep their original spelling, not the stripped form.
             Return rawType ' Fallback
         End If
+    End Function
+
+    ''' <summary>
+    ''' Read probes and their tips from XML-Files
+    ''' </summary>
+    ''' <param name="sPath">As String</param>
+    ''' <returns>List of Probes with Tips</returns>
+    Public Function ProbesFromXml(sPath As String) As List(Of ClsProbe)
+        Try
+            Dim aryTips As List(Of ClsProbe) = New List(Of ClsProbe)
+
+            ' Each XML file directly in sPath becomes one probe. Its ID is the first Name element
+            ' in document order.
+            For Each sFile As String In GetFilesByExtension(sPath, ".XML", SearchOption.TopDirectoryOnly).ToArray
+                Dim xmlDoc As New XDocument
+
+                xmlDoc = XDocument.Load(sFile)
+
+                aryTips.Add(New ClsProbe With {.ID = xmlDoc.Descendants("Name").Value,
+                            .Tips = New List(Of Tip)})
+
+                ' Every Tip element anywhere in the file becomes a tip of this probe. Its ID and
+                ' Nick are both the tip's Name.
+                Dim items() = xmlDoc.Descendants.Elements("Tip").Select(Function(d) d).ToArray
+                For Each item As XElement In items
+
+                    ' The diameter comes from the first Hotspot under a Component of the tip. A
+                    ' tip without one makes c(0) throw.
+                    Dim c() = item.Descendants.Elements("Component").Elements("Hotspot").ToArray
+
+                    aryTips(aryTips.Count - 1).Tips.Add(New Tip With {.ID = item.Element("Name").Value,
+                                .Nick = item.Element("Name").Value,
+                                .Diam = c(0).Element("Diameter").Value})
+
+                Next
+
+            Next
+
+            Return aryTips
+
+        Catch ex As Exception
+            ' Any error in any file discards all probes read so far, and an empty list is
+            ' returned.
+            WriteErrorMessage(ex, True)
+        End Try
+
+        Return New List(Of ClsProbe)
+
     End Function
 
 End Module

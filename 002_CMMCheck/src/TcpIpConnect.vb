@@ -133,7 +133,7 @@ Public Class TcpIpConnect
 
             ' Konvertieren in String
             If slice.IsSingleSegment Then
-                line = System.Text.Encoding.UTF8.GetString(slice.FirstSpan)
+                line = System.Text.Encoding.UTF8.GetString(slice.First.ToArray())
             Else
                 line = System.Text.Encoding.UTF8.GetString(slice.ToArray())
             End If
