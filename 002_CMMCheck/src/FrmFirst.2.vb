@@ -760,7 +760,7 @@ Partial Public Class FrmFirst
         Next
         cbxProbe.Items.Clear()
         cbxProbe.Items.AddRange(Dmis.Probes.Select(Function(p) CObj(p.ID)).ToArray())
-        Dim index As Integer = cbxProbe.Items.IndexOf(LastUsed.ProbeID)
+        Dim index As Integer = cbxProbe.Items.IndexOf(If(LastUsed.ProbeID, ""))
         cbxProbe.SelectedIndex = If(index < 0 AndAlso cbxProbe.Items.Count > 0, 0, index)
     End Sub
 
