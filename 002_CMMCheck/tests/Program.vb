@@ -1,0 +1,65 @@
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the program's main window as My.Application does, each time in a folder of its own with a
+''' PC-DMIS stand-in home of its own; answers message boxes and keeps their texts.
+''' </summary>
+Friend Module Program
+
+    Friend ReadOnly Messages As New List(Of String)
+    Friend ReadOnly Answers As New Queue(Of DialogResult)
+    Private watcher As Timer
+
+    Friend Function Start(Optional prepare As Action(Of String) = Nothing) As FrmFirst
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "cmmcheck-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Environment.CurrentDirectory = folder
+        Environment.SetEnvironmentVariable("PCDMIS_STANDIN_HOME", Path.Combine(folder, "pcdmis"))
+        PCDLRN.StandIn.Stop()
+        CMM_Check.My.MySettings.Default.Reset()
+        Messages.Clear()
+        Answers.Clear()
+        prepare?.Invoke(folder)
+        WatchMessageBoxes()
+        Dim form As FrmFirst = CMM_Check.My.MyProject.Forms.FrmFirst
+        form.Show()
+        Pump(200)
+        Return form
+    End Function
+
+    ''' <summary>Lets the window handle its messages and timers until the condition holds.</summary>
+    Friend Function Pump(milliseconds As Integer, Optional condition As Func(Of Boolean) = Nothing) As Boolean
+        Dim watch = Stopwatch.StartNew()
+        Do
+            Application.DoEvents()
+            If condition IsNot Nothing AndAlso condition() Then Return True
+            Threading.Thread.Sleep(20)
+        Loop While watch.ElapsedMilliseconds < milliseconds
+        Return condition Is Nothing
+    End Function
+
+    Private Sub WatchMessageBoxes()
+        If watcher IsNot Nothing Then Return
+        watcher = New Timer With {.Interval = 50}
+        AddHandler watcher.Tick,
+            Sub()
+                For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+                    Messages.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                    box.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+                Next
+            End Sub
+        watcher.Start()
+    End Sub
+
+    ''' <summary>Calls a private member of the window, as its events do.</summary>
+    Friend Function CallMember(target As Object, name As String, ParamArray args As Object()) As Object
+        Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args)
+    End Function
+
+    Friend Function Field(target As Object, name As String) As Object
+        Return target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target)
+    End Function
+
+End Module
