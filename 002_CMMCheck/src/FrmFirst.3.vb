@@ -546,9 +546,9 @@ Partial Public Class FrmFirst
 
     ''' <summary>
     ''' Adds the results of the routine that just ended to the run's output file (OutputFileName): the
-    ''' routine writes them beside itself into text files named after it (e.g. Sphere_Results.txt), one
-    ''' "field;value" line each with the field names of OutputLabels. The first routine of a run also
-    ''' writes the run's header. Result files are removed once read, so each counts once.
+    ''' routine writes them beside itself into text files, one "field;value" line each with the field
+    ''' names of OutputLabels. The first routine of a run also writes the run's header. Result files
+    ''' are removed once read, so each counts once.
     ''' </summary>
     Private Sub WriteOutputFile(orientation As ComboBox)
         Try
@@ -574,7 +574,7 @@ Partial Public Class FrmFirst
                 End With
             End If
             lines.Add($"{OutputLabels.tPartProgramName};{routineName}")
-            For Each resultFile As String In IO.Directory.GetFiles(routineFolder, routineName & "*.txt")
+            For Each resultFile As String In IO.Directory.GetFiles(routineFolder, "*.txt")
                 lines.AddRange(IO.File.ReadAllLines(resultFile).Where(Function(line) line.Trim().Length > 0))
                 IO.File.Delete(resultFile)
                 ResultsFileCount += 1

@@ -53,6 +53,34 @@ Friend Module Program
         watcher.Start()
     End Sub
 
+    ''' <summary>
+    ''' An artefact file in the program's artefact folder and a probe file of the PC-DMIS stand-in.
+    ''' </summary>
+    Friend Sub PrepareArtefactAndProbe(folder As String)
+        Dim artefacts As String = Path.Combine(folder, New ClsApplication().WorkingPath, "Artefacts")
+        Directory.CreateDirectory(artefacts)
+        Dim artefact As New ClsArtefact With {.Type = "CMM-Check 2.0", .Name = "A1", .SNo = "S1",
+            .Sphere = New Sphere With {.SNo = "K1", .CalDiam = 25.4, .Alpha = 11.5},
+            .Gauge = New Gauge With {.SNo = "G1", .Alpha = 11.5}}
+        artefact.Gauge.Lengths.Add(New GaugeLengths With {.NomLen = 20, .CalLen = 20.0001, .Selected = True})
+        artefact.Gauge.Lengths.Add(New GaugeLengths With {.NomLen = 100, .CalLen = 100.0002, .Selected = True})
+        JsonHandling.WriteJsonFile(Path.Combine(artefacts, "A1.json"), New RootArtefact With {.Artefact = artefact})
+        Dim probes As String = Path.Combine(folder, "pcdmis", "Probes")
+        Directory.CreateDirectory(probes)
+        File.WriteAllLines(Path.Combine(probes, "PROBE1.PRB"), {"T1A0B0;3;Front", "T1A90B0;3;Side"})
+        File.WriteAllLines(Path.Combine(probes, "PROBE2.PRB"), {"T2A0B0;5;", "T2A0B90;5;", "T2A90B90;5;"})
+    End Sub
+
+    ''' <summary>
+    ''' What the program's start does once PC-DMIS runs and the licence is valid (CanUsePcd behind its
+    ''' licence check): the stand-in runs, its settings are read and the probes listed.
+    ''' </summary>
+    Friend Sub StartPcdmisBehindLicence(form As FrmFirst)
+        PCD.App = New Engine_PCDLRN.PCDMIS().StartPCDMISProces(App.WorkingPath, False, Nothing, False)
+        Reg_OriRead()
+        form.BtRefreshProbes.PerformClick()
+    End Sub
+
     ''' <summary>Calls a private member of the window, as its events do.</summary>
     Friend Function CallMember(target As Object, name As String, ParamArray args As Object()) As Object
         Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args)
