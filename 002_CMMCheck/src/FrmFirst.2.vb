@@ -10,6 +10,8 @@ Partial Public Class FrmFirst
     Private CopyRoutine As String
     Private OutFileNameSingle As String
     Private NoGaugeList As List(Of CheckBox)
+    ''' <summary>While a probe fills the tip boxes, their first tips are no choice to remember.</summary>
+    Private fillingTips As Boolean
 
     Private Sub ChUseMP_CheckedChanged(sender As Object, e As EventArgs) Handles ChUseMP.CheckedChanged
         Dim mp As Boolean = True
@@ -788,6 +790,7 @@ Partial Public Class FrmFirst
             Dim items As Object() = tips.Select(Function(t) CObj(t.ID)).ToArray()
             Dim lastTips As String() = {LastUsed.Tip1, LastUsed.Tip2, LastUsed.MpTip1, LastUsed.MpTip2, LastUsed.MpTip3, LastUsed.MpTip4, LastUsed.MpTip5}
             Dim boxes As ComboBox() = GetTipComboBoxes()
+            fillingTips = True
             For i As Integer = 0 To boxes.Length - 1
                 boxes(i).Items.Clear()
                 boxes(i).Items.AddRange(items)
@@ -795,13 +798,15 @@ Partial Public Class FrmFirst
             Next
         Catch ex As Exception
             WriteErrorMessage(ex, True)
+        Finally
+            fillingTips = False
         End Try
     End Sub
 
     Private Sub CbxTipSph_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxTipSph.SelectedIndexChanged
         Try
-            LastUsed.Tip1 = cbxTipSph.Text
-            My.Settings.LastTip1 = cbxTipSph.Text
+            If Not fillingTips Then LastUsed.Tip1 = cbxTipSph.Text
+            If Not fillingTips Then My.Settings.LastTip1 = cbxTipSph.Text
             ' A tip named with both T and A angles sits on a wrist.
             If cbxTipSph.Text.Length > 0 Then My.Settings.Wrist = cbxTipSph.Text.Contains("T") AndAlso cbxTipSph.Text.Contains("A")
             If FirstFormLoaded Then ChManAlign.Text = ChManAlignText()
@@ -812,8 +817,8 @@ Partial Public Class FrmFirst
 
     Private Sub CbxTipGauge_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxTipGauge.SelectedIndexChanged
         Try
-            LastUsed.Tip2 = cbxTipGauge.Text
-            My.Settings.LastTip2 = cbxTipGauge.Text
+            If Not fillingTips Then LastUsed.Tip2 = cbxTipGauge.Text
+            If Not fillingTips Then My.Settings.LastTip2 = cbxTipGauge.Text
             If FirstFormLoaded Then ChManAlign.Text = ChManAlignText()
         Catch ex As Exception
             WriteErrorMessage(ex, True)
@@ -822,6 +827,7 @@ Partial Public Class FrmFirst
 
     Private Sub CbxTipMP_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxTip1.SelectedIndexChanged, cbxTip2.SelectedIndexChanged, cbxTip3.SelectedIndexChanged, cbxTip4.SelectedIndexChanged, cbxTip5.SelectedIndexChanged
         Try
+            If fillingTips Then Exit Try
             With LastUsed
                 Select Case True
                     Case sender Is cbxTip1 : .MpTip1 = cbxTip1.Text : My.Settings.MPTip1 = .MpTip1

@@ -11,7 +11,7 @@ Module MdlPcdProbes
     ''' </summary>
     Public Function ListOfProbes() As List(Of ClsProbe)
 
-        Dim bAppVisible As Boolean = PCD.App?.Visible
+        Dim bAppVisible As Boolean = If(PCD.App?.Visible, False)
 
         Try
 
@@ -97,7 +97,7 @@ Module MdlPcdProbes
     Private Function ProbesFromPcdAutomation() As List(Of ClsProbe)
         Dim oProbes As New List(Of ClsProbe)
         ' Kept so the Finally block can restore the visibility afterwards.
-        Dim bAppVisible As Boolean = PCD.App?.Visible
+        Dim bAppVisible As Boolean = If(PCD.App?.Visible, False)
 
         Try
             ' With no open routine, nothing is read and an empty list is returned.

@@ -22,6 +22,11 @@ Friend Module Program
         Messages.Clear()
         Answers.Clear()
         prepare?.Invoke(folder)
+        Return Restart()
+    End Function
+
+    ''' <summary>Starts the main window again in the same folder, with the settings of the last run.</summary>
+    Friend Function Restart() As FrmFirst
         WatchMessageBoxes()
         Dim form As FrmFirst = CMM_Check.My.MyProject.Forms.FrmFirst
         form.Show()
