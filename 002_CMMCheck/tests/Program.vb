@@ -18,6 +18,8 @@ Friend Module Program
         Environment.CurrentDirectory = folder
         Environment.SetEnvironmentVariable("PCDMIS_STANDIN_HOME", Path.Combine(folder, "pcdmis"))
         PCDLRN.StandIn.Stop()
+        PCD = Nothing
+        Dmis = New ClsPCDMIS
         CMM_Check.My.MySettings.Default.Reset()
         Messages.Clear()
         Answers.Clear()
