@@ -13,6 +13,10 @@ Friend Module Program
     Private watcher As Timer
 
     Friend Function Start(Optional prepare As Action(Of String) = Nothing) As FrmFirst
+        ' Windows a failed test left open go first.
+        For Each window In Application.OpenForms.Cast(Of Form)().ToList()
+            window.Dispose()
+        Next
         Dim folder As String = Path.Combine(Path.GetTempPath(), "cmmcheck-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Environment.CurrentDirectory = folder
