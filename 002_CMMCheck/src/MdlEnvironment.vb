@@ -232,7 +232,7 @@ Module MdlEnvironment
         ' Get predefined configurations from the GetConnectionConfig function
         Dim predefined = GetConnectionConfig(Attr)
         If predefined IsNot Nothing Then
-          networkAddress = predefined.Value.Key
+          networkAddress = If(String.IsNullOrEmpty(My.Settings.ControllerAddress), predefined.Value.Key, My.Settings.ControllerAddress)
           port = predefined.Value.Value
         End If
 

@@ -31,6 +31,7 @@ Friend Module MdlUpdater
 
         Try
             Dim updaterUrl = String.Format("{0}/{1}", "https://downloads.vendor.example/PC-DMIS_Solution_Modules", "PC-DMIS_CMM-CHECK")
+            If Not String.IsNullOrEmpty(My.Settings.UpdateUrl) Then updaterUrl = My.Settings.UpdateUrl
             updater = New LORROTIX.Updater(updaterUrl)
             Dim hasUpdate As Boolean = Await Task.Run(Function() updater.CheckForUpdateAsync()).ConfigureAwait(False)
 

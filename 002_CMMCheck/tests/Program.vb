@@ -97,6 +97,13 @@ Friend Module Program
         Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args)
     End Function
 
+    Friend Function FreePort() As Integer
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        FreePort = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+        listener.Stop()
+    End Function
+
     Friend Function Field(target As Object, name As String) As Object
         Return target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target)
     End Function
