@@ -37,4 +37,18 @@ Public Class ProbeTests
         form.Close()
     End Sub
 
+    <Fact>
+    Public Sub HexMFMachineListsTheToolAssembliesOfItsServer()
+        Dim form = Program.Start()
+        AppSettings.CMM.CmmAttributes.Interface = "I++"
+        AppSettings.CMM.CmmAttributes.Controller = "hexmf"
+        Using Program.StartHexMFServer()
+            form.BtRefreshProbes.PerformClick()
+        End Using
+        Assert.Equal({"ASSEMBLY_1", "ASSEMBLY_2"}, form.cbxProbe.Items.Cast(Of String)())
+        Assert.Equal({"T1A0B0", "T1A90B180"}, form.cbxTipSph.Items.Cast(Of String)())
+        Assert.Empty(Program.Messages)
+        form.Close()
+    End Sub
+
 End Class

@@ -97,6 +97,32 @@ Friend Module Program
         Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args)
     End Function
 
+    ''' <summary>The HexMF stand-in server with its data file, on wss://localhost:8333; ends when disposed.</summary>
+    Friend Function StartHexMFServer() As IDisposable
+        Dim stub As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "stubs", "HexMFServer"))
+        Dim server = Process.Start(New ProcessStartInfo("dotnet", String.Join(" ", {"bin/Debug/net10.0/HexMFServer.dll", "HexMF.json", "cert/localhost.pem", "cert/localhost.key"})) With {
+            .WorkingDirectory = stub, .UseShellExecute = False, .RedirectStandardOutput = True})
+        Pump(20000, Function()
+                        Try
+                            Using New Net.Sockets.TcpClient("localhost", 8333)
+                                Return True
+                            End Using
+                        Catch ex As Net.Sockets.SocketException
+                            Return False
+                        End Try
+                    End Function)
+        Return New ServerProcess With {.Process = server}
+    End Function
+
+    Private Class ServerProcess
+        Implements IDisposable
+        Public Process As Process
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Process.Kill()
+            Process.WaitForExit()
+        End Sub
+    End Class
+
     Friend Function FreePort() As Integer
         Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         listener.Start()
