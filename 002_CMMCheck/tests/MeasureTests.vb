@@ -1,7 +1,9 @@
 Public Class MeasureTests
 
-    Private Shared Function ChooseTwoTests() As FrmFirst
-        Dim form = Program.Start(AddressOf Program.PrepareArtefactAndProbe)
+    Private Shared ReadOnly Monitoring As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "stubs", "CmmMonitoring", "bin", "Debug", "net48"))
+
+    Private Shared Function ChooseTwoTests(Optional prepare As Action(Of String) = Nothing) As FrmFirst
+        Dim form = Program.Start(If(prepare, AddressOf Program.PrepareArtefactAndProbe))
         form.CbArtType.SelectedItem = "CMM-Check 2.0"
         form.ChUseP.Checked = True
         form.ChUseGauge.Checked = True
@@ -12,7 +14,13 @@ Public Class MeasureTests
 
     <Fact>
     Public Sub RunOfTwoTestsWritesTheOutputFileFromTheRoutinesResults()
-        Dim form = ChooseTwoTests()
+        ' CMM Monitoring is found where its registry entry points.
+        Dim form = ChooseTwoTests(Sub(folder)
+                                      Program.PrepareArtefactAndProbe(folder)
+                                      Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\Eltero\CMM Monitoring", "ProgramPath", Monitoring)
+                                      File.Delete(Path.Combine(Monitoring, "CMM Monitoring.log"))
+                                  End Sub)
+        AppSettings.AppGeneral.AutoStartCmmMonitoring = True
         Assert.False(form.btnMeas.Enabled)
 
         Program.CallMember(form, "BtnMeas_Click_1", form.btnMeas, EventArgs.Empty)
@@ -33,6 +41,8 @@ Public Class MeasureTests
         Assert.Contains("RIGHT=""1""", File.ReadAllLines(Path.Combine(App.MRPath, "CMM-Check2.0", "Sphere.PRG")).First(Function(l) l.Contains("USEPTEST")))
         Assert.True(File.Exists(Path.Combine(PCDLRN.StandIn.Home, "Alignments", "A_BASE2_0.ALN")))
         Assert.Empty(Dmis.Measurement.RoutineParameter)
+        Assert.Contains("started with: -m last", File.ReadAllText(Path.Combine(Monitoring, "CMM Monitoring.log")))
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\Eltero")
         form.Close()
     End Sub
 
