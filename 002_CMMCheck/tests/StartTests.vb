@@ -17,4 +17,16 @@ Public Class StartTests
         Assert.Empty(Program.Messages)
     End Sub
 
+    <Fact>
+    Public Sub WherePcdmisRunsTheStartEndsOnTheRefusedLicence()
+        Dim form = Program.Start()
+        Call New Engine_PCDLRN.PCDMIS().StartPCDMISProces(App.WorkingPath, False, Nothing, False)
+
+        Assert.False(CBool(Program.CallMember(form, "CheckOnStart")))
+        Assert.True(CBool(Program.Field(form, "PcdIsRunning")))
+        Assert.False(LicenseValid.Valid)
+        Assert.Empty(Program.Messages)
+        form.Close()
+    End Sub
+
 End Class
