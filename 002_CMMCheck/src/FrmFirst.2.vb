@@ -805,8 +805,10 @@ Partial Public Class FrmFirst
 
     Private Sub CbxTipSph_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxTipSph.SelectedIndexChanged
         Try
-            If Not fillingTips Then LastUsed.Tip1 = cbxTipSph.Text
-            If Not fillingTips Then My.Settings.LastTip1 = cbxTipSph.Text
+            If Not fillingTips Then
+                LastUsed.Tip1 = cbxTipSph.Text
+                My.Settings.LastTip1 = cbxTipSph.Text
+            End If
             ' A tip named with both T and A angles sits on a wrist.
             If cbxTipSph.Text.Length > 0 Then My.Settings.Wrist = cbxTipSph.Text.Contains("T") AndAlso cbxTipSph.Text.Contains("A")
             If FirstFormLoaded Then ChManAlign.Text = ChManAlignText()
@@ -817,8 +819,10 @@ Partial Public Class FrmFirst
 
     Private Sub CbxTipGauge_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxTipGauge.SelectedIndexChanged
         Try
-            If Not fillingTips Then LastUsed.Tip2 = cbxTipGauge.Text
-            If Not fillingTips Then My.Settings.LastTip2 = cbxTipGauge.Text
+            If Not fillingTips Then
+                LastUsed.Tip2 = cbxTipGauge.Text
+                My.Settings.LastTip2 = cbxTipGauge.Text
+            End If
             If FirstFormLoaded Then ChManAlign.Text = ChManAlignText()
         Catch ex As Exception
             WriteErrorMessage(ex, True)
